@@ -4,7 +4,7 @@ Imports System.Drawing.Imaging
 
 Namespace Random_Desktop
 Public Class frmConverter
-    Dim DIR As String = My.Computer.FileSystem.SpecialDirectories.MyPictures & "\"
+    Dim DIR As String = My.Computer.FileSystem.SpecialDirectories.MyPictures & IO.Path.DirectorySeparatorChar
     Dim FILE As String
     Private Sub btnConvert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConvert.Click
         On Error Resume Next
@@ -23,7 +23,7 @@ Public Class frmConverter
             ' with JPG becomes "BMPS.BMP". The name was upper-cased first so it matches the
             ' upper-case list entries.
             FileName = Replace(UCase(FileName), FileType.Text, "BMP")
-            SrcBmp.Save(My.Computer.FileSystem.SpecialDirectories.MyPictures & "\RandomBG\" & FileName, Imaging.ImageFormat.Bmp)
+            SrcBmp.Save(My.Computer.FileSystem.SpecialDirectories.MyPictures & IO.Path.DirectorySeparatorChar & "RandomBG" & IO.Path.DirectorySeparatorChar & FileName, Imaging.ImageFormat.Bmp)
 
             Resultz = MsgBox("Are you done converting?", 4)
 
@@ -59,8 +59,8 @@ Public Class frmConverter
 
     Private Sub btnFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFolder.Click
         If FolderBrowser.ShowDialog() <> DialogResult.OK Then Exit Sub
-        ' The trailing "\" is needed because the preview path is built as DIR & FILE.
-        DIR = FolderBrowser.SelectedPath & "\"
+        ' The trailing separator is needed because the preview path is built as DIR & FILE.
+        DIR = FolderBrowser.SelectedPath & IO.Path.DirectorySeparatorChar
         PictureSelection.Items.Clear()
 
         For Each Picture As String In My.Computer.FileSystem.GetFiles(DIR)

@@ -7,9 +7,9 @@ Public Class frmRD
     Dim Delete As Byte
 
     ''' <summary>
-    ''' The trailing backslash lets file names be appended directly.
+    ''' The trailing separator lets file names be appended directly.
     ''' </summary>
-    Dim DIR As String = My.Computer.FileSystem.SpecialDirectories.MyPictures & "\RandomBG\"
+    Dim DIR As String = My.Computer.FileSystem.SpecialDirectories.MyPictures & IO.Path.DirectorySeparatorChar & "RandomBG" & IO.Path.DirectorySeparatorChar
 
     Dim SS As Byte = 0
     Dim IntervalSS As Integer
@@ -23,7 +23,7 @@ Public Class frmRD
 
     Private Sub frmRD_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        For Each FILE In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.MyPictures & "\RandomBG\")
+        For Each FILE In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.MyPictures & IO.Path.DirectorySeparatorChar & "RandomBG" & IO.Path.DirectorySeparatorChar)
 
             PictureSelection.Items.Add(My.Computer.FileSystem.GetFileInfo(FILE).Name)
 
@@ -45,13 +45,13 @@ Public Class frmRD
 
             ' Show image in the picturebox
             FILE = PictureSelection.Text
-            Preview.Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.MyPictures & "\RandomBG\" & FILE)
+            Preview.Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.MyPictures & IO.Path.DirectorySeparatorChar & "RandomBG" & IO.Path.DirectorySeparatorChar & FILE)
 
             ' Generate random wallpaper
             Dim Random As New Wallpaper
             ' Enum.Parse needs the combo text to be a Wallpaper.Style name; binding it to GetNames
             ' with DropDownList keeps it so.
-            Random.SetWallpaper(My.Computer.FileSystem.SpecialDirectories.MyPictures & "\RandomBG\" & FILE, [Enum].Parse(GetType(Wallpaper.Style), styleComboBox.Text))
+            Random.SetWallpaper(My.Computer.FileSystem.SpecialDirectories.MyPictures & IO.Path.DirectorySeparatorChar & "RandomBG" & IO.Path.DirectorySeparatorChar & FILE, [Enum].Parse(GetType(Wallpaper.Style), styleComboBox.Text))
 
         Catch Ex As Exception
 
@@ -84,7 +84,7 @@ Public Class frmRD
     Private Sub btnBackround_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBackround.Click
 
         Dim Bg As New Wallpaper
-        Bg.SetWallpaper(My.Computer.FileSystem.SpecialDirectories.MyPictures & "\RandomBG\" & FILE, [Enum].Parse(GetType(Wallpaper.Style), styleComboBox.Text))
+        Bg.SetWallpaper(My.Computer.FileSystem.SpecialDirectories.MyPictures & IO.Path.DirectorySeparatorChar & "RandomBG" & IO.Path.DirectorySeparatorChar & FILE, [Enum].Parse(GetType(Wallpaper.Style), styleComboBox.Text))
 
     End Sub
 
@@ -228,10 +228,11 @@ Public Class frmRD
                 Me.Text = "(" & Counter & " Second Remaining)"
             ElseIf Counter = 0 Then
                 Me.Text = "(" & Counter & " Seconds Remaining)"
-                Counter = Speed
             End If
 
         End If
+
+        If Counter = 0 Then Counter = Speed
     End Sub
 
     Private Sub CountdownSwitch_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CountdownSwitch.CheckedChanged
