@@ -16,7 +16,7 @@ Public Class Program1Tests
     End Sub
 
     ' The width tells the pictures apart in Preview.
-    Shared Sub AddPicture(name As String, width As Integer)
+    Public Shared Sub AddPicture(name As String, width As Integer)
         Using Picture As New Bitmap(width, 20)
             Picture.Save(Path.Combine(RandomBG, name), Imaging.ImageFormat.Jpeg)
         End Using
