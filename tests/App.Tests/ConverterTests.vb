@@ -1,5 +1,3 @@
-Imports Random_Desktop
-
 Public Class ConverterTests
 
     Shared ReadOnly MyPictures As String = Environment.GetFolderPath(Environment.SpecialFolder.MyPictures)

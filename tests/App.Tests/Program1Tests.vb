@@ -1,5 +1,3 @@
-Imports Random_Desktop
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Class Program1Tests
@@ -142,7 +140,6 @@ Public Class Program1Tests
         Directory.CreateDirectory(RandomBG)
         AddPicture("a.jpg", 30)
         Main.btnRefresh.PerformClick()
-        Main.PictureSelection.SelectedIndex = 0
         Main.btnNext.PerformClick()
         File.Delete(Recorded)
         Main.btnNext.PerformClick()
