@@ -23,6 +23,9 @@ Public Class frmRD
 
     Private Sub frmRD_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
+        ' A first start has no RandomBG yet; this leaves an existing one as it is.
+        My.Computer.FileSystem.CreateDirectory(DIR)
+
         For Each FILE In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.MyPictures & IO.Path.DirectorySeparatorChar & "RandomBG" & IO.Path.DirectorySeparatorChar)
 
             PictureSelection.Items.Add(My.Computer.FileSystem.GetFileInfo(FILE).Name)
@@ -64,7 +67,9 @@ Public Class frmRD
         Try
 
             FILE = PictureSelection.Text
+            Dim Shown As Image = Preview.Image
             Preview.Image = Image.FromFile(DIR & FILE)
+            If Shown IsNot Nothing Then Shown.Dispose()
 
         Catch Ex As Exception
 
@@ -92,9 +97,9 @@ Public Class frmRD
 
         PictureSelection.Items.Clear()
 
-        For Each FILE In My.Computer.FileSystem.GetFiles(DIR)
+        For Each Picture As String In My.Computer.FileSystem.GetFiles(DIR)
 
-            PictureSelection.Items.Add(My.Computer.FileSystem.GetFileInfo(FILE).Name)
+            PictureSelection.Items.Add(My.Computer.FileSystem.GetFileInfo(Picture).Name)
 
         Next
 

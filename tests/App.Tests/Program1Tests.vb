@@ -72,6 +72,8 @@ Public Class Program1Tests
 
     <Fact>
     Public Sub StartWithEmptyRandomBGLeavesTheWallpaper()
+        ' On a first start RandomBG does not exist yet.
+        Directory.Delete(RandomBG)
         Dim Main = Start()
 
         Assert.True(Main.Visible)
@@ -114,6 +116,7 @@ Public Class Program1Tests
         AddPicture("a.jpg", 30)
         AddPicture("b.jpg", 40)
         Dim Main = Start()
+        Dim Started = File.ReadAllText(Recorded).TrimEnd()
 
         ClickItem(Main.PictureSelection, Main.PictureSelection.Items.IndexOf("b.jpg"), 2)
         Assert.Equal(New Object() {"a.jpg"}, Main.PictureSelection.Items.Cast(Of Object).ToArray())
@@ -122,6 +125,10 @@ Public Class Program1Tests
         AddPicture("c.jpg", 50)
         Main.btnRefresh.PerformClick()
         Assert.Equal(New Object() {"a.jpg", "b.jpg", "c.jpg"}, Main.PictureSelection.Items.Cast(Of Object).OrderBy(Function(Name) Name).ToArray())
+
+        ' With no picture clicked since, Set Background sets the one drawn at start.
+        Main.btnBackround.PerformClick()
+        Assert.Equal(Started, File.ReadAllText(Recorded).TrimEnd())
     End Sub
 
     <Fact>
