@@ -25,6 +25,11 @@ Public Class frmConverter
             FileName = Replace(UCase(FileName), FileType.Text, "BMP")
             SrcBmp.Save(My.Computer.FileSystem.SpecialDirectories.MyPictures & IO.Path.DirectorySeparatorChar & "RandomBG" & IO.Path.DirectorySeparatorChar & FileName, Imaging.ImageFormat.Bmp)
 
+            If Err.Number <> 0 Then
+                MsgBox(Err.Description)
+                Exit Sub
+            End If
+
             Resultz = MsgBox("Are you done converting?", 4)
 
             If Resultz = vbYes Then
@@ -47,7 +52,9 @@ Public Class frmConverter
             FILE = PictureSelection.Text
             ' The list holds every file in the folder, so a file that fails to load is skipped and
             ' the previous preview stays.
+            Dim Shown As Image = Preview.Image
             Preview.Image = Image.FromFile(DIR & FILE)
+            If Shown IsNot Nothing Then Shown.Dispose()
         Catch ex As Exception
         End Try
     End Sub

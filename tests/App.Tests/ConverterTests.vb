@@ -23,7 +23,7 @@ Public Class ConverterTests
         Return My.MyProject.Forms.frmConverter
     End Function
 
-    ' Answers the next modal dialog as a user would: does choose in it, then clicks the button.
+    ' Answers the next modal dialog as a user would: does choose in it, then clicks the button, if one is named.
     Shared Sub Answer(button As String, Optional choose As Action(Of Form) = Nothing)
         Dim Timer As New Timer With {.Interval = 100}
         AddHandler Timer.Tick, Sub()
@@ -31,7 +31,7 @@ Public Class ConverterTests
                                    If Dialog Is Nothing Then Exit Sub
                                    Timer.Stop()
                                    If choose IsNot Nothing Then choose(Dialog)
-                                   Dialog.Controls.OfType(Of Button).First(Function(Found) Found.Text = button).PerformClick()
+                                   If button IsNot Nothing Then Dialog.Controls.OfType(Of Button).First(Function(Found) Found.Text = button).PerformClick()
                                End Sub
         Timer.Start()
     End Sub
@@ -93,11 +93,25 @@ Public Class ConverterTests
     End Sub
 
     <Fact>
-    Public Sub ConvertWithNothingSelectedSavesNothing()
+    Public Sub ConvertWithNothingSelectedOrNoPreviewSavesNothing()
         Dim Converter = Open()
 
         Converter.btnConvert.PerformClick()
 
+        Assert.Empty(Directory.GetFiles(RandomBG))
+        Assert.True(Converter.Visible)
+
+        ' Selected without a click, the picture has no preview: the failure is told, not asked about.
+        Converter.FileType.Text = "JPG"
+        Converter.PictureSelection.SelectedIndex = Converter.PictureSelection.Items.IndexOf("x.jpg")
+        Dim Buttons As String() = Nothing
+        Answer(Nothing, Sub(Dialog)
+                            Buttons = Dialog.Controls.OfType(Of Button).Select(Function(Found) Found.Text).ToArray()
+                            Dialog.DialogResult = DialogResult.OK
+                        End Sub)
+        Converter.btnConvert.PerformClick()
+
+        Assert.Equal({"OK"}, Buttons)
         Assert.Empty(Directory.GetFiles(RandomBG))
         Assert.True(Converter.Visible)
     End Sub
