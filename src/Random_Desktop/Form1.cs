@@ -70,9 +70,8 @@ namespace Random_Desktop
             folder.RootFolder = System.Environment.SpecialFolder.Desktop;
             folder.ShowNewFolderButton = false;
             folder.Description = "Please select the folder that contains your pictures";
-            // The result is not checked, so Cancel still copies SelectedPath, which may be empty,
-            // into Loc.
-            folder.ShowDialog();
+            // Cancel keeps the current location and list.
+            if (folder.ShowDialog() != DialogResult.OK) return;
             Txt_Loc.Text = folder.SelectedPath;
             Loc = folder.SelectedPath;
             Get_Files();
@@ -165,8 +164,8 @@ namespace Random_Desktop
 
         private void Form1_FormClosing(object sender, FormClosingEventArgs e)
         {
-            // Closing applies the settings and hides the form rather than ending it; the values
-            // are then saved so the next start reads them.
+            // Closing applies the settings and saves them so the next start reads them; the form
+            // then closes, which ends the program.
             Define_Settings();
             My.MyProject.Computer.Registry.SetValue(@"HKEY_CURRENT_USER\Software\OBDEZA\RandomDesktop", "Location", Loc);
             My.MyProject.Computer.Registry.SetValue(@"HKEY_CURRENT_USER\Software\OBDEZA\RandomDesktop", "Time", Time);

@@ -115,6 +115,11 @@ public class Form1Tests
     {
         var form = Start();
 
+        Answer("Cancel");
+        form.Button2.PerformClick();
+        Assert.Equal(MyPictures, form.Txt_Loc.Text);
+        Assert.Equal(InMyPictures(Pictures), Listed(form));
+
         Answer("OK", ChooseOther);
         form.Button2.PerformClick();
 
