@@ -10,6 +10,7 @@ fi
 for project in tests/*/*.*proj; do
   dotnet build "$project"
 done
-for project in tests/*/*.*proj; do
-  HOME=$(mktemp -d) xvfb-run -a stubs/windows.sh dotnet test "$project" --no-build
-done
+# One X server for all runs: xvfb-run started right after another may hand out a display that is not ready yet.
+xvfb-run -a bash -ec 'for project in tests/*/*.*proj; do
+  HOME=$(mktemp -d) stubs/windows.sh dotnet test "$project" --no-build
+done'
