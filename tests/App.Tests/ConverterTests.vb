@@ -5,9 +5,7 @@ Public Class ConverterTests
     Shared ReadOnly Other As String = Path.Combine(MyPictures, "Other")
 
     Public Sub New()
-        For Each Folder In {MyPictures, Other}
-            If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
-        Next
+        If Directory.Exists(MyPictures) Then Directory.Delete(MyPictures, True)
         Directory.CreateDirectory(RandomBG)
         Directory.CreateDirectory(Other)
         Program1Tests.AddPicture(Path.Combine(MyPictures, "x.jpg"), 30)
@@ -36,30 +34,26 @@ Public Class ConverterTests
         Timer.Start()
     End Sub
 
-    Shared Function Names(list As ListBox) As Object()
-        Return list.Items.Cast(Of Object).OrderBy(Function(Name) Name).ToArray()
-    End Function
-
     <Fact>
     Public Sub ListsMyPicturesAChosenFolderAndRefreshes()
         Dim Converter = Open()
-        Assert.Equal(New Object() {"notes.txt", "x.jpg"}, Names(Converter.PictureSelection))
+        Assert.Equal(New Object() {"notes.txt", "x.jpg"}, Program1Tests.Names(Converter.PictureSelection))
 
         Answer("Cancel")
         Converter.btnFolder.PerformClick()
-        Assert.Equal(New Object() {"notes.txt", "x.jpg"}, Names(Converter.PictureSelection))
+        Assert.Equal(New Object() {"notes.txt", "x.jpg"}, Program1Tests.Names(Converter.PictureSelection))
 
         Answer("OK", Sub(Dialog)
                          Dim Tree = Dialog.Controls.OfType(Of TreeView).Single()
                          Tree.SelectedNode = Tree.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(Node) Node.Text = "Other")
                      End Sub)
         Converter.btnFolder.PerformClick()
-        Assert.Equal(New Object() {"y.jpg"}, Names(Converter.PictureSelection))
+        Assert.Equal(New Object() {"y.jpg"}, Program1Tests.Names(Converter.PictureSelection))
 
         Program1Tests.ClickItem(Converter.PictureSelection, 0, 2)
         Assert.Empty(Converter.PictureSelection.Items)
         Converter.btnRefresh.PerformClick()
-        Assert.Equal(New Object() {"y.jpg"}, Names(Converter.PictureSelection))
+        Assert.Equal(New Object() {"y.jpg"}, Program1Tests.Names(Converter.PictureSelection))
     End Sub
 
     <Fact>

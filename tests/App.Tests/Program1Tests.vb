@@ -20,6 +20,10 @@ Public Class Program1Tests
         End Using
     End Sub
 
+    Shared Function Names(list As ListBox) As Object()
+        Return list.Items.Cast(Of Object).OrderBy(Function(Name) Name).ToArray()
+    End Function
+
     Shared Function DesktopValue(name As String) As Object
         Return Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Control Panel\Desktop").GetValue(name)
     End Function
@@ -61,7 +65,7 @@ Public Class Program1Tests
 
         Dim Main = Start()
 
-        Assert.Equal(New Object() {"a.jpg", "b.jpg", "c.jpg"}, Main.PictureSelection.Items.Cast(Of Object).OrderBy(Function(Name) Name).ToArray())
+        Assert.Equal(New Object() {"a.jpg", "b.jpg", "c.jpg"}, Names(Main.PictureSelection))
         Assert.Equal("Stretched", Main.styleComboBox.Text)
         Dim Selected As String = Main.PictureSelection.Text
         Assert.Equal(Image.FromFile(Path.Combine(RandomBG, Selected)).Width, Main.Preview.Image.Width)
@@ -124,7 +128,7 @@ Public Class Program1Tests
 
         AddPicture("c.jpg", 50)
         Main.btnRefresh.PerformClick()
-        Assert.Equal(New Object() {"a.jpg", "b.jpg", "c.jpg"}, Main.PictureSelection.Items.Cast(Of Object).OrderBy(Function(Name) Name).ToArray())
+        Assert.Equal(New Object() {"a.jpg", "b.jpg", "c.jpg"}, Names(Main.PictureSelection))
 
         ' With no picture clicked since, Set Background sets the one drawn at start.
         Main.btnBackround.PerformClick()
