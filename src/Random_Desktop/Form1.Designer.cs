@@ -1,17 +1,3 @@
-using System;
-
-using Random_Desktop.My;
-
-using Microsoft.VisualBasic;
-
-using Microsoft.VisualBasic.FileIO;
-
-
-using System.Windows.Forms;
-
-using System.Drawing;
-
-
 namespace Random_Desktop
 {
     [Microsoft.VisualBasic.CompilerServices.DesignerGenerated()]

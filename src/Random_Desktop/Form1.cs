@@ -1,21 +1,10 @@
 using System;
-
-using Random_Desktop.My;
-
-using Microsoft.VisualBasic;
-
-using Microsoft.VisualBasic.CompilerServices;
-
-using Microsoft.VisualBasic.FileIO;
-
 using System.Collections;
-
-using System.Windows.Forms;
-
-
-using System.Runtime.CompilerServices;
-
 using System.Runtime.InteropServices;
+using System.Windows.Forms;
+using Microsoft.VisualBasic;
+using Microsoft.VisualBasic.CompilerServices;
+using Microsoft.VisualBasic.FileIO;
 
 namespace Random_Desktop
 {
@@ -31,7 +20,7 @@ namespace Random_Desktop
         private const int SPI_SETDESKWALLPAPER = 20;
         private const int SPIF_UPDATEINIFILE = 0x1;
 
-        [System.Runtime.InteropServices.DllImport("user32", EntryPoint = "SystemParametersInfoA", CharSet = CharSet.Ansi, ExactSpelling = true, SetLastError = true)]
+        [DllImport("user32", EntryPoint = "SystemParametersInfoA", CharSet = CharSet.Ansi, ExactSpelling = true, SetLastError = true)]
         private static extern int SystemParametersInfo(int uAction, int uParam, [MarshalAs(UnmanagedType.VBByRefStr)] ref string lpvParam, int fuWinIni);
         public Form1()
         {
@@ -87,20 +76,18 @@ namespace Random_Desktop
             extensions.Add("JPE");
             extensions.Add("BMP");
             string Ext;
-            string SE;
             // Walks every subfolder. An empty or missing Loc, or an unreadable folder, throws
             // here.
             foreach (string Files in My.MyProject.Computer.FileSystem.GetFiles(Loc, SearchOption.SearchAllSubDirectories))
             {
-                SE = Files;
                 // Takes the text after the last dot and uppercases it, so "a.Jpg" matches "JPG". A
                 // file with no dot yields the whole path, which never matches.
-                Ext = Strings.Mid(SE, Strings.InStrRev(SE, ".") + 1).ToUpper();
+                Ext = Strings.Mid(Files, Strings.InStrRev(Files, ".") + 1).ToUpper();
                 foreach (var i in extensions)
                 {
                     // A text comparison against each allowed extension; a file is added at most
                     // once because the extensions are distinct.
-                    if (Operators.ConditionalCompareObjectEqual(Ext, RuntimeHelpers.GetObjectValue(i), false))
+                    if (Ext.Equals(i))
                     {
                         ListBox1.Items.Add(Files);
                     }
@@ -124,7 +111,6 @@ namespace Random_Desktop
                 // non-empty. On an empty list SelectedItem stays null and the catch below swallows
                 // the failure.
                 int Rnd = Gen.Next(0, ListBox1.Items.Count);
-                ListBox1.Items.IndexOf(Rnd);
                 ListBox1.SelectedIndex = Rnd;
                 wallpaper = ListBox1.SelectedItem.ToString();
                 // The ANSI entry point is used, so a path with characters outside the current code
@@ -134,17 +120,14 @@ namespace Random_Desktop
                 Timer1.Enabled = true;
                 // Each shown picture is removed so none repeats until the whole folder tree has
                 // been cycled; the list is then rebuilt.
-                ListBox1.Items.Remove(RuntimeHelpers.GetObjectValue(ListBox1.SelectedItem));
+                ListBox1.Items.Remove(ListBox1.SelectedItem);
                 if (ListBox1.Items.Count == 0)
                 {
                     Get_Files();
                 }
             }
-            catch (Exception ex)
+            catch (Exception)
             {
-                Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(ex);
-                Exception eEx = ex;
-                Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
             }
         }
 
@@ -174,57 +157,55 @@ namespace Random_Desktop
 
         private void Form1_Load(object sender, EventArgs e)
         {
+            this.Hide();
+            ShowInTaskbar = false;
+            Visible = false;
+
+            try
             {
-                this.Hide();
-                ShowInTaskbar = false;
-                Visible = false;
-
-                try
+                if (My.MyProject.Computer.Registry.CurrentUser.OpenSubKey(@"Software\OBDEZA\RandomDesktop") != null)
                 {
-                    if (My.MyProject.Computer.Registry.CurrentUser.OpenSubKey(@"Software\OBDEZA\RandomDesktop") != null)
-                    {
-                        exists = true;
-                    }
+                    exists = true;
                 }
-                finally
-                {
-                    My.MyProject.Computer.Registry.CurrentUser.Close();
-                }
+            }
+            finally
+            {
+                My.MyProject.Computer.Registry.CurrentUser.Close();
+            }
 
-                // First run only: seed defaults of My Pictures, 1 minute and Center (2).
-                if (exists == false)
-                {
-                    My.MyProject.Computer.Registry.SetValue(@"HKEY_CURRENT_USER\Software\OBDEZA\RandomDesktop", "Location", My.MyProject.Computer.FileSystem.SpecialDirectories.MyPictures);
-                    My.MyProject.Computer.Registry.SetValue(@"HKEY_CURRENT_USER\Software\OBDEZA\RandomDesktop", "Time", 1);
-                    My.MyProject.Computer.Registry.SetValue(@"HKEY_CURRENT_USER\Software\OBDEZA\RandomDesktop", "WPStyle", 2);
-                }
+            // First run only: seed defaults of My Pictures, 1 minute and Center (2).
+            if (exists == false)
+            {
+                My.MyProject.Computer.Registry.SetValue(@"HKEY_CURRENT_USER\Software\OBDEZA\RandomDesktop", "Location", My.MyProject.Computer.FileSystem.SpecialDirectories.MyPictures);
+                My.MyProject.Computer.Registry.SetValue(@"HKEY_CURRENT_USER\Software\OBDEZA\RandomDesktop", "Time", 1);
+                My.MyProject.Computer.Registry.SetValue(@"HKEY_CURRENT_USER\Software\OBDEZA\RandomDesktop", "WPStyle", 2);
+            }
 
-                //Gets the previous values for the location of the images and the time
-                REG_Location = Conversions.ToString(My.MyProject.Computer.Registry.GetValue(@"HKEY_CURRENT_USER\Software\OBDEZA\RandomDesktop", "Location", My.MyProject.Computer.FileSystem.SpecialDirectories.MyPictures));
-                REG_Time = Conversions.ToString(My.MyProject.Computer.Registry.GetValue(@"HKEY_CURRENT_USER\Software\OBDEZA\RandomDesktop", "Time", 1));
-                // The fallback 3 (Stretch) differs from the seeded 2; it applies only when the key
-                // exists without a WPStyle value.
-                WPStyle = Conversions.ToInteger(My.MyProject.Computer.Registry.GetValue(@"HKEY_CURRENT_USER\Software\OBDEZA\RandomDesktop", "WPStyle", 3));
-                GenieStyle();
+            //Gets the previous values for the location of the images and the time
+            REG_Location = Conversions.ToString(My.MyProject.Computer.Registry.GetValue(@"HKEY_CURRENT_USER\Software\OBDEZA\RandomDesktop", "Location", My.MyProject.Computer.FileSystem.SpecialDirectories.MyPictures));
+            REG_Time = Conversions.ToString(My.MyProject.Computer.Registry.GetValue(@"HKEY_CURRENT_USER\Software\OBDEZA\RandomDesktop", "Time", 1));
+            // The fallback 3 (Stretch) differs from the seeded 2; it applies only when the key
+            // exists without a WPStyle value.
+            WPStyle = Conversions.ToInteger(My.MyProject.Computer.Registry.GetValue(@"HKEY_CURRENT_USER\Software\OBDEZA\RandomDesktop", "WPStyle", 3));
+            GenieStyle();
 
-                //Loads them
-                Loc = REG_Location;
-                Txt_Loc.Text = REG_Location;
-                Time_Limit.Text = REG_Time;
-                // Throws if the stored Time is not a whole number.
-                Time = Conversions.ToInteger(REG_Time);
+            //Loads them
+            Loc = REG_Location;
+            Txt_Loc.Text = REG_Location;
+            Time_Limit.Text = REG_Time;
+            // Throws if the stored Time is not a whole number.
+            Time = Conversions.ToInteger(REG_Time);
 
-                //Initiates the program
-                Define_Settings();
-                Get_Files();
+            //Initiates the program
+            Define_Settings();
+            Get_Files();
 
-                Microsoft.Win32.RegistryKey Key = My.MyProject.Computer.Registry.CurrentUser.OpenSubKey(@"Software\Microsoft\Windows\CurrentVersion\Run", true);
-                // The Run entry's presence, not its content, decides the menu check; any value
-                // other than "False" counts as enabled.
-                if (Operators.CompareString(Conversions.ToString(Key.GetValue("Random Desktop", "False")), "False", false) != 0)
-                {
-                    LOS.Checked = true;
-                }
+            Microsoft.Win32.RegistryKey Key = My.MyProject.Computer.Registry.CurrentUser.OpenSubKey(@"Software\Microsoft\Windows\CurrentVersion\Run", true);
+            // The Run entry's presence, not its content, decides the menu check; any value
+            // other than "False" counts as enabled.
+            if (Conversions.ToString(Key.GetValue("Random Desktop", "False")) != "False")
+            {
+                LOS.Checked = true;
             }
         }
 
@@ -254,8 +235,7 @@ namespace Random_Desktop
             // button.
             switch (WPStyle)
             {
-                case 1  // Tile
-           :
+                case 1: // Tile
                     {
                         WallPaperStyle.SetValue("TileWallpaper", "1");
                         WallPaperStyle.SetValue("WallpaperStyle", "0");
@@ -263,8 +243,7 @@ namespace Random_Desktop
                         break;
                     }
 
-                case 2  // Center
-           :
+                case 2: // Center
                     {
                         WallPaperStyle.SetValue("TileWallpaper", "0");
                         WallPaperStyle.SetValue("WallpaperStyle", "0");
@@ -272,8 +251,7 @@ namespace Random_Desktop
                         break;
                     }
 
-                case 3  // Stretch
-           :
+                case 3: // Stretch
                     {
                         WallPaperStyle.SetValue("TileWallpaper", "0");
                         WallPaperStyle.SetValue("WallpaperStyle", "2");
