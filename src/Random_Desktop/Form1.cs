@@ -78,18 +78,18 @@ namespace Random_Desktop
             string Ext;
             // Walks every subfolder. An empty or missing Loc, or an unreadable folder, throws
             // here.
-            foreach (string Files in My.MyProject.Computer.FileSystem.GetFiles(Loc, SearchOption.SearchAllSubDirectories))
+            foreach (string File in My.MyProject.Computer.FileSystem.GetFiles(Loc, SearchOption.SearchAllSubDirectories))
             {
                 // Takes the text after the last dot and uppercases it, so "a.Jpg" matches "JPG". A
                 // file with no dot yields the whole path, which never matches.
-                Ext = Strings.Mid(Files, Strings.InStrRev(Files, ".") + 1).ToUpper();
+                Ext = Strings.Mid(File, Strings.InStrRev(File, ".") + 1).ToUpper();
                 foreach (var i in extensions)
                 {
                     // A text comparison against each allowed extension; a file is added at most
                     // once because the extensions are distinct.
                     if (Ext.Equals(i))
                     {
-                        ListBox1.Items.Add(Files);
+                        ListBox1.Items.Add(File);
                     }
                 }
             }
@@ -104,7 +104,7 @@ namespace Random_Desktop
                 Timer1.Enabled = false;
                 // Layout values are written to the registry before the wallpaper is set, because
                 // setting the wallpaper is what makes Windows reread them.
-                GenieStyle();
+                ApplyStyle();
                 var Gen = new Random();
                 string wallpaper;
                 // Upper bound is exclusive, so Rnd is a valid index whenever the list is
@@ -187,7 +187,7 @@ namespace Random_Desktop
             // The fallback 3 (Stretch) differs from the seeded 2; it applies only when the key
             // exists without a WPStyle value.
             WPStyle = Conversions.ToInteger(My.MyProject.Computer.Registry.GetValue(@"HKEY_CURRENT_USER\Software\OBDEZA\RandomDesktop", "WPStyle", 3));
-            GenieStyle();
+            ApplyStyle();
 
             //Loads them
             Loc = REG_Location;
@@ -228,7 +228,7 @@ namespace Random_Desktop
             }
         }
 
-        private void GenieStyle()
+        private void ApplyStyle()
         {
             var WallPaperStyle = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Control Panel").OpenSubKey("Desktop", true);
             // 1 tile, 2 center, 3 stretch. Any other value writes nothing and checks no radio
@@ -262,7 +262,7 @@ namespace Random_Desktop
         }
 
         /// <summary>
-        /// The choice is held until the next tick or close calls GenieStyle; it is not applied at
+        /// The choice is held until the next tick or close calls ApplyStyle; it is not applied at
         /// once.
         /// </summary>
         private void rdTile_Click(object sender, EventArgs e)
