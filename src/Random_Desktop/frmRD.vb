@@ -26,15 +26,14 @@ Public Class frmRD
         ' A first start has no RandomBG yet; this leaves an existing one as it is.
         My.Computer.FileSystem.CreateDirectory(DIR)
 
-        For Each FILE In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.MyPictures & IO.Path.DirectorySeparatorChar & "RandomBG" & IO.Path.DirectorySeparatorChar)
+        For Each FILE In My.Computer.FileSystem.GetFiles(DIR)
 
             PictureSelection.Items.Add(My.Computer.FileSystem.GetFileInfo(FILE).Name)
 
         Next
 
         styleComboBox.DataSource = [Enum].GetNames(GetType(Wallpaper.Style))
-        ' This needs Wallpaper.Style to have at least three names.
-        styleComboBox.SelectedIndex = 2
+        styleComboBox.SelectedIndex = Wallpaper.Style.Stretched
 
         Try
 
@@ -48,13 +47,13 @@ Public Class frmRD
 
             ' Show image in the picturebox
             FILE = PictureSelection.Text
-            Preview.Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.MyPictures & IO.Path.DirectorySeparatorChar & "RandomBG" & IO.Path.DirectorySeparatorChar & FILE)
+            Preview.Image = Image.FromFile(DIR & FILE)
 
             ' Generate random wallpaper
-            Dim Random As New Wallpaper
+            Dim Bg As New Wallpaper
             ' Enum.Parse needs the combo text to be a Wallpaper.Style name; binding it to GetNames
             ' with DropDownList keeps it so.
-            Random.SetWallpaper(My.Computer.FileSystem.SpecialDirectories.MyPictures & IO.Path.DirectorySeparatorChar & "RandomBG" & IO.Path.DirectorySeparatorChar & FILE, [Enum].Parse(GetType(Wallpaper.Style), styleComboBox.Text))
+            Bg.SetWallpaper(DIR & FILE, [Enum].Parse(GetType(Wallpaper.Style), styleComboBox.Text))
 
         Catch Ex As Exception
 
@@ -89,7 +88,7 @@ Public Class frmRD
     Private Sub btnBackround_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBackround.Click
 
         Dim Bg As New Wallpaper
-        Bg.SetWallpaper(My.Computer.FileSystem.SpecialDirectories.MyPictures & IO.Path.DirectorySeparatorChar & "RandomBG" & IO.Path.DirectorySeparatorChar & FILE, [Enum].Parse(GetType(Wallpaper.Style), styleComboBox.Text))
+        Bg.SetWallpaper(DIR & FILE, [Enum].Parse(GetType(Wallpaper.Style), styleComboBox.Text))
 
     End Sub
 
@@ -114,11 +113,8 @@ Public Class frmRD
     ByVal vnMaximumNumber As Integer)
 
         Randomize()
-        Dim lnRandomNuber As Object
 
-        lnRandomNuber = CInt(Int((vnMaximumNumber - vnMinimumNumber + 1) * Rnd() + vnMinimumNumber))
-
-        Return lnRandomNuber
+        Return CInt(Int((vnMaximumNumber - vnMinimumNumber + 1) * Rnd() + vnMinimumNumber))
 
     End Function
 
@@ -180,8 +176,8 @@ Public Class frmRD
             FILE = PictureSelection.Text
 
             ' Generate random wallpaper
-            Dim Random As New Wallpaper
-            Random.SetWallpaper(DIR & FILE, [Enum].Parse(GetType(Wallpaper.Style), styleComboBox.Text))
+            Dim Bg As New Wallpaper
+            Bg.SetWallpaper(DIR & FILE, [Enum].Parse(GetType(Wallpaper.Style), styleComboBox.Text))
 
         Catch Ex As Exception
 
@@ -203,8 +199,8 @@ Public Class frmRD
             FILE = PictureSelection.Text
 
             ' Generate random wallpaper
-            Dim Random As New Wallpaper
-            Random.SetWallpaper(DIR & FILE, [Enum].Parse(GetType(Wallpaper.Style), styleComboBox.Text))
+            Dim Bg As New Wallpaper
+            Bg.SetWallpaper(DIR & FILE, [Enum].Parse(GetType(Wallpaper.Style), styleComboBox.Text))
 
         Catch Ex As Exception
 
