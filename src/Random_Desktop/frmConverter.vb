@@ -10,7 +10,7 @@ Public Class frmConverter
         On Error Resume Next
         Dim SrcBmp As New Bitmap(Preview.Image)
         Dim FileName As String
-        Dim Resultz As MsgBoxResult
+        Dim Result As MsgBoxResult
 
         FileName = PictureSelection.Text
         FileName = FileName.ToUpper
@@ -30,9 +30,9 @@ Public Class frmConverter
                 Exit Sub
             End If
 
-            Resultz = MsgBox("Are you done converting?", 4)
+            Result = MsgBox("Are you done converting?", MsgBoxStyle.YesNo)
 
-            If Resultz = vbYes Then
+            If Result = vbYes Then
                 Me.Close()
             Else
                 Exit Sub
